@@ -158,8 +158,7 @@ Public Class F000_LogIn
         start = False
         Try
             Dim xl As Object
-            Dim t As Type = Type.GetTypeFromProgID("Excel.Application")
-            xl = Activator.CreateInstance(t)
+            xl = CreateObject("Excel.Application")
             If xl Is Nothing Then
                 CC.ShowMsg(msg, "EXC")
                 Return ver
@@ -169,7 +168,7 @@ Public Class F000_LogIn
             If Not Double.TryParse(verObj.ToString(), ver) Then
                 ver = -1
             End If
-            Marshal.ReleaseComObject(xl)
+            If Marshal.IsComObject(xl) Then Marshal.ReleaseComObject(xl)
         Catch ex1 As Exception
             ver = -1
             If start Then
