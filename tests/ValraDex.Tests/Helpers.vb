@@ -102,7 +102,7 @@ Public Module Ui
                            done.Set()
                        End Try
                    End Sub)
-        If Not done.Wait(180000) Then Throw New TimeoutException("UI action did not finish")
+        If Not done.Wait(60000) Then Throw New TimeoutException("UI action did not finish; open: " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & If(x.Visible, "+", "-") & If(x.Modal, "m", ""))) & " msgs: " & String.Join("|", Messages))
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 

@@ -1,0 +1,102 @@
+' J1 log in, J2 the login method dialog, J3 the menu.
+Public Class LogInMenuTests
+    Private Const REG As String = "software\VB and VBA Program Settings\Zalvezo\SQLServer"
+
+    Public Sub New()
+        Ui.Reset()
+        CnSt()
+        For Each item As String In {"F000_ComputerName", "F000_Instance", "F000_DataBase", "F000_Auth", "F000_PW"}
+            CC.SetRegistry(REG, item, String.Empty)
+        Next
+        CC.SetRegistry(REG, "F000_Auth", CC.AUTH_WIN)
+    End Sub
+
+    ''' <summary>Opens the login screen, types the values, and chooses the method in F010_SetDB.</summary>
+    Private Shared Function Type(vcomputer As String, vdb As String, vmix As Boolean, vpw As String, Optional vok As Boolean = True) As F000_LogIn
+        Dim f As New F000_LogIn
+        f.Show()
+        f.txtComputer.Text = vcomputer
+        f.txtDatabase.Text = vdb
+        Ui.OnModal("F010_SetDB") = Sub(d As Form)
+                                       Dim s As F010_SetDB = CType(d, F010_SetDB)
+                                       If vmix Then s.rdoMix.Checked = True Else s.rdoWindows.Checked = True
+                                       s.txtPW.Text = vpw
+                                       If vok Then s.btnOK.PerformClick() Else s.btnCancel.PerformClick()
+                                   End Sub
+        f.btnAuth.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub SqlServerLoginOpensMenuAndIsRememberedOnNextStart()
+        Ui.Run(Sub()
+                   Global.ValraDex.My.Settings.CnSt = String.Empty
+                   Dim f As F000_LogIn = Type("localhost," & Port.ToString(), DB, True, SA_PW)
+                   Assert.True(f.btnLogIn.Enabled)
+                   f.btnLogIn.PerformClick()
+                   Assert.Empty(Messages)
+                   Assert.False(f.Visible)
+                   Assert.True(Global.ValraDex.My.MyProject.Forms.F050_Menu.Visible)
+                   Assert.Equal("Data Source=localhost," & Port.ToString() & ";User ID=sa;Password=" & SA_PW & ";Initial Catalog=" & DB, Global.ValraDex.My.Settings.CnSt)
+                   Assert.Equal(DB, Global.ValraDex.My.Settings.DbName)
+                   Assert.Equal(CC.AUTH_MIX, CC.GetRegistry(REG, "F000_Auth", ""))
+                   Dim again As New F000_LogIn
+                   again.Show()
+                   Assert.Equal("localhost," & Port.ToString(), again.txtComputer.Text)
+                   Assert.Equal(DB, again.txtDatabase.Text)
+                   Assert.Contains("(Ver ", again.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RefusesEmptyNamesAndAWrongPassword()
+        Ui.Run(Sub()
+                   Dim f As F000_LogIn = Type("", DB, True, SA_PW)
+                   f.btnLogIn.PerformClick()
+                   f.txtComputer.Text = "localhost," & Port.ToString()
+                   f.txtDatabase.Text = " "
+                   f.btnLogIn.PerformClick()
+                   f.Dispose()
+                   Type("localhost," & Port.ToString(), DB, True, "wrong").btnLogIn.PerformClick()
+                   Assert.Equal({"コンピュータ名を入力してください。", "データベース名を入力してください。", "データベースとの接続ができません。"}, Messages)
+                   Assert.False(Global.ValraDex.My.MyProject.Forms.F050_Menu.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheMethodDialogKeepsTheEarlierMethod()
+        CC.SetRegistry(REG, "F000_Auth", CC.AUTH_MIX)
+        CC.SetRegistry(REG, "F000_PW", SA_PW)
+        Ui.Run(Sub()
+                   Dim f As F000_LogIn = Type("localhost," & Port.ToString(), DB, False, "", vok:=False)
+                   f.btnLogIn.PerformClick()
+                   Assert.Empty(Messages)
+                   Assert.Contains("User ID=sa", Global.ValraDex.My.Settings.CnSt)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MenuOpensEachScreenAndComesBack()
+        MakeTable("menu1", 1)
+        Ui.Run(Sub()
+                   Dim menu As F050_Menu = Global.ValraDex.My.MyProject.Forms.F050_Menu
+                   menu.Show()
+                   menu.btnRead.PerformClick()
+                   Assert.False(menu.Visible)
+                   Dim f110 As F110_TableRead = OpenForm(Of F110_TableRead)()
+                   Assert.True(f110.Visible)
+                   f110.btnBack.PerformClick()
+                   Assert.True(menu.Visible)
+                   menu.btnOperation.PerformClick()
+                   Assert.False(menu.Visible)
+                   OpenForm(Of F130_Operation)().btnBack.PerformClick()
+                   Assert.True(menu.Visible)
+                   menu.btnPost.PerformClick()
+                   Assert.False(menu.Visible)
+                   OpenForm(Of F120_Post1)().btnBack.PerformClick()
+                   Assert.True(OpenForm(Of F050_Menu)().Visible)
+                   OpenForm(Of F050_Menu)().btnLogIn.PerformClick()
+                   Assert.True(OpenForm(Of F000_LogIn)().Visible)
+               End Sub)
+    End Sub
+End Class
