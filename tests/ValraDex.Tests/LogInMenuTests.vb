@@ -49,6 +49,31 @@ Public Class LogInMenuTests
     End Sub
 
     <Fact>
+    Public Sub WindowsLoginGoesThroughTheKerberosRealm()
+        CnSt()
+        Dim repo As String = Path.GetDirectoryName(Path.GetDirectoryName(MonitorMdb()))
+        Dim psi As New Diagnostics.ProcessStartInfo("bash", """" & Path.Combine(repo, "stubs", "krb5-realm.sh") & """ " & Port.ToString())
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        Using p As Diagnostics.Process = Diagnostics.Process.Start(psi)
+            For Each pair As String In p.StandardOutput.ReadToEnd().Trim().Replace("export ", "").Split(" "c)
+                Environment.SetEnvironmentVariable(pair.Split("="c)(0), pair.Substring(pair.IndexOf("="c) + 1))
+            Next
+            p.WaitForExit()
+        End Using
+        Ui.Run(Sub()
+                   Dim f As New F000_LogIn
+                   f.Show()
+                   f.txtComputer.Text = "localhost," & Port.ToString()
+                   f.txtDatabase.Text = DB
+                   f.btnLogIn.PerformClick()
+                   Assert.Empty(Messages)
+                   Assert.Contains("Integrated Security=SSPI", Global.ValraDex.My.Settings.CnSt)
+                   Assert.True(Global.ValraDex.My.MyProject.Forms.F050_Menu.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RefusesEmptyNamesAndAWrongPassword()
         Ui.Run(Sub()
                    Dim f As F000_LogIn = Type("", DB, True, SA_PW)
