@@ -68,6 +68,7 @@ Partial Class F111_TableView
         Me.dgvData.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dgvData.BackgroundColor = System.Drawing.SystemColors.ScrollBar
         Me.dgvData.Location = New System.Drawing.Point(20, 52)
+        Me.dgvData.RowTemplate.Height = 28
         Me.dgvData.Size = New System.Drawing.Size(720, 400)
         Me.dgvData.TabIndex = 0
         Me.dgvData.Name = "dgvData"

@@ -44,7 +44,9 @@ for port in "${@:-1433}"; do
   kadmin.local -q "getprinc MSSQLSvc/localhost:$port@$realm" 2>/dev/null | grep -q Principal: ||
     kadmin.local -q "addprinc -randkey MSSQLSvc/localhost:$port@$realm" >/dev/null
 done
-pgrep -f "krb5kdc.*$dir" >/dev/null || krb5kdc -P "$dir/kdc.pid" -n >/dev/null 2>&1 &
+if ! pgrep -f "krb5kdc -P $dir/" >/dev/null; then
+  krb5kdc -P "$dir/kdc.pid" -n </dev/null >/dev/null 2>&1 &
+fi
 sleep 1
 echo valradex | kinit "valradex@$realm" >/dev/null
 echo "export KRB5_CONFIG=$KRB5_CONFIG KRB5CCNAME=$KRB5CCNAME"
