@@ -99,6 +99,8 @@ Public Class ExcelLB
     ''' </summary>
     Public Sub SaveAs(vbook As Object, vfile As String)
         Dim b As XBook = DirectCast(vbook, XBook)
+        ' As Excel does, a name without an extension is saved as .xlsx.
+        If IO.Path.GetExtension(vfile).Length = 0 Then vfile &= ".xlsx"
         Using doc As SpreadsheetDocument = SpreadsheetDocument.Create(vfile, SpreadsheetDocumentType.Workbook)
             Dim wbp As WorkbookPart = doc.AddWorkbookPart()
             wbp.Workbook = New Workbook()
