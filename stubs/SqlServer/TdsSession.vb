@@ -356,10 +356,10 @@ Public Class TdsSession
             Case "DATETIME", "DATE", "SMALLDATETIME", "DATETIME2" : c.Kind = "DAT" : c.Size = 8
             Case "NVARCHAR", "VARCHAR", "NCHAR", "CHAR", "NTEXT", "TEXT"
                 c.Kind = "STR"
-                c.Size = If(IsNumeric(arg) AndAlso CInt(arg) <= 4000, CInt(If(arg, "0")), -1)
+                c.Size = If(IsNumeric(arg) AndAlso CInt(arg) <= 4000, CInt(arg), -1)
             Case "VARBINARY", "BINARY", "IMAGE", "BLOB"
                 c.Kind = "BIN"
-                c.Size = If(IsNumeric(arg) AndAlso CInt(arg) <= 8000, CInt(If(arg, "0")), -1)
+                c.Size = If(IsNumeric(arg) AndAlso CInt(arg) <= 8000, CInt(arg), -1)
             Case Else : Return Nothing
         End Select
         Return c
