@@ -15,7 +15,6 @@ Public Class TdsSession
     Private _out As New MemoryStream
     Private _packetSize As Integer = 4096
     Private _db As SqliteConnection
-    Private _dbName As String = String.Empty
     ''' <summary>The open transaction's descriptor, 0 when none is open.</summary>
     Private _tranId As Long = 0
 
@@ -38,7 +37,7 @@ Public Class TdsSession
                 Select Case type
                     Case PKT_PRELOGIN : WritePrelogin()
                     Case PKT_LOGIN7 : If Not Login(msg) Then Send() : Exit Do
-                    Case PKT_BATCH : Execute(Encoding.Unicode.GetString(msg, SkipHeaders(msg), msg.Length - SkipHeaders(msg)), Nothing)
+                    Case PKT_BATCH : Dim at As Integer = SkipHeaders(msg) : Execute(Encoding.Unicode.GetString(msg, at, msg.Length - at), Nothing)
                     Case PKT_RPC : Rpc(msg)
                     Case PKT_TRANSACTION : Transaction(msg)
                     Case PKT_ATTENTION : WriteDone(DONE_ATTN, 0, 0)
@@ -150,7 +149,6 @@ Public Class TdsSession
             Return False
         End If
         _db = Program.OpenDatabase(db)
-        _dbName = db
         Using cmd As New SqliteCommand(
             "CREATE TEMP VIEW INFORMATION_SCHEMA_TABLES AS SELECT @db AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, " &
             "name COLLATE NOCASE AS TABLE_NAME, CASE type WHEN 'table' THEN 'BASE TABLE' ELSE 'VIEW' END AS TABLE_TYPE " &
