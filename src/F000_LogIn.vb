@@ -77,7 +77,7 @@ Public Class F000_LogIn
     End Sub
 
     Private Sub Form_Closing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If _toNext = True Then
+        If _toNext = True OrElse e.CloseReason = CloseReason.ApplicationExitCall Then
             Return
         End If
         ' アプリケーションを終了する

@@ -31,7 +31,7 @@ Public Class F050_Menu
     End Sub
 
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If _toLogIn Then Return
+        If _toLogIn OrElse e.CloseReason = CloseReason.ApplicationExitCall Then Return
         ' アプリケーションを終了する
         CC.DeleteAccessOP()
         Application.Exit()

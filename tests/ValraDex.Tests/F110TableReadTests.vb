@@ -1,6 +1,7 @@
 ' J4: reading a table with F110_TableRead; J5: the viewer F111_TableView and its Excel save.
 Imports ExcelDataReader
 
+<Collection("Program")>
 Public Class F110TableReadTests
     Public Sub New()
         Ui.Reset()

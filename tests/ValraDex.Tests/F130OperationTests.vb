@@ -1,4 +1,5 @@
 ' J9: INSERT/UPDATE/DELETE through F130_Operation, and the SQL Server rules the jobs rest on.
+<Collection("Program")>
 Public Class F130OperationTests
     Public Sub New()
         Ui.Reset()
@@ -25,13 +26,13 @@ Public Class F130OperationTests
                    Assert.Equal("DELETE FROM [op1] ", f.txtSQL.Text)
 
                    Execute(f, "INSERT INTO [op1] (id, name) VALUES (1, 'a'), (2, 'b')")
-                   Execute(f, "UPDATE [op1] SET name = 'z' WHERE id = 2")
+                   Execute(f, "UPDATE [op1] SET name = N'りんご' WHERE id = 2")
                    Execute(f, "DELETE FROM [op1] WHERE id = 1")
                    ' Two messages a statement: the confirmation, then the count.
                    Assert.Equal({"このSQL文を実行します。", "2件の処理をしました。", "このSQL文を実行します。", "1件の処理をしました。",
                                  "このSQL文を実行します。", "1件の処理をしました。"}, Messages)
                End Sub)
-        Assert.Equal("z", Sql("SELECT name FROM op1"))
+        Assert.Equal("りんご", Sql("SELECT name FROM op1"))
         Assert.Equal(1L, Convert.ToInt64(Sql("SELECT COUNT(*) FROM op1")))
     End Sub
 

@@ -24,10 +24,17 @@ Public Module Server
             psi.RedirectStandardOutput = True
             _process = Process.Start(psi)
             Port = Integer.Parse(_process.StandardOutput.ReadLine().Split(":"c).Last())
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() _process.Kill()
         End If
         Return "Data Source=localhost," & Port.ToString() & ";User ID=sa;Password=" & SA_PW & ";Initial Catalog=" & DB
     End Function
+
+    ''' <summary>Stops the stand-in when all tests have run (the test host is ended without ProcessExit).</summary>
+    Public Class StopAtEnd
+        Implements IDisposable
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If _process IsNot Nothing Then _process.Kill()
+        End Sub
+    End Class
 
     Public Function Sql(vsql As String) As Object
         Using cn As New SqlConnection(CnSt())
@@ -67,6 +74,11 @@ Public Module Server
         Throw New FileNotFoundException(".testdata/Monitor.mdb: run .ci/run once to fetch it")
     End Function
 End Module
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of Server.StopAtEnd)
+End Class
 
 Public Module Ui
     Private ReadOnly _queue As New BlockingCollection(Of Action)

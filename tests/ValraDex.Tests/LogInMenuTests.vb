@@ -1,4 +1,5 @@
 ' J1 log in, J2 the login method dialog, J3 the menu.
+<Collection("Program")>
 Public Class LogInMenuTests
     Private Const REG As String = "software\VB and VBA Program Settings\Zalvezo\SQLServer"
 
@@ -98,6 +99,54 @@ Public Class LogInMenuTests
                    Assert.Empty(Messages)
                    Assert.Contains("User ID=sa", Global.ValraDex.My.Settings.CnSt)
                End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program by its own Main on a UI thread of its own (Application.Exit would end the
+    ''' shared one), runs vstep on each tick, and waits for the program to end.
+    ''' </summary>
+    Private Shared Sub RunProgram(vstep As Action)
+        Dim err As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Using tm As New Timer With {.Interval = 100}
+                                              AddHandler tm.Tick, Sub() vstep()
+                                              tm.Start()
+                                              Try
+                                                  GetType(F000_LogIn).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                                              Catch ex As Exception
+                                                  err = ex
+                                              End Try
+                                          End Using
+                                      End Sub)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(60000), "the program did not end")
+        Assert.Null(err)
+    End Sub
+
+    <Fact>
+    Public Sub EndOnTheLoginScreenAndOnTheMenuEndsTheProgram()
+        CC.SetRegistry(REG, "F000_ComputerName", "localhost," & Port.ToString())
+        CC.SetRegistry(REG, "F000_DataBase", DB)
+        CC.SetRegistry(REG, "F000_Auth", CC.AUTH_MIX)
+        CC.SetRegistry(REG, "F000_PW", SA_PW)
+        For Each viaMenu As Boolean In {False, True}
+            File.WriteAllText(CC.AccessOP, String.Empty)
+            Dim menuEnded As Boolean = False
+            RunProgram(Sub()
+                           Dim login As F000_LogIn = OpenForm(Of F000_LogIn)()
+                           If OpenForm(Of F050_Menu)() IsNot Nothing Then
+                               menuEnded = True
+                               OpenForm(Of F050_Menu)().btnEnd.PerformClick()
+                           ElseIf login IsNot Nothing AndAlso login.Visible Then
+                               If viaMenu Then login.btnLogIn.PerformClick() Else login.btnEnd.PerformClick()
+                           End If
+                       End Sub)
+            Assert.Equal(viaMenu, menuEnded)
+            Assert.False(File.Exists(CC.AccessOP))
+            Assert.Empty(Application.OpenForms)
+            Assert.Empty(Messages)
+        Next
     End Sub
 
     <Fact>
