@@ -11,6 +11,8 @@ Imports System.Threading
 Public Module Server
     Public Const SA_PW As String = "Test#Pw1"
     Public Const DB As String = "TestDB"
+    ''' <summary>Named instance, whose port the client asks for over SSRP (UDP 1434).</summary>
+    Public Const INSTANCE As String = "SQLEXPRESS"
     Private _process As Process
     Public Port As Integer
 
@@ -19,7 +21,7 @@ Public Module Server
         If _process Is Nothing Then
             Dim data As String = Path.Combine(Path.GetTempPath(), "valradex-tests-" & Guid.NewGuid().ToString("N"))
             Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SqlServer.exe") &
-                """ --port 0 --sa-password " & SA_PW & " --data """ & data & """ --database " & DB)
+                """ --port 0 --instance " & INSTANCE & " --sa-password " & SA_PW & " --data """ & data & """ --database " & DB)
             psi.UseShellExecute = False
             psi.RedirectStandardOutput = True
             _process = Process.Start(psi)

@@ -53,7 +53,7 @@ Public Class LogInMenuTests
     Public Sub WindowsLoginGoesThroughTheKerberosRealm()
         CnSt()
         Dim repo As String = Path.GetDirectoryName(Path.GetDirectoryName(MonitorMdb()))
-        Dim psi As New Diagnostics.ProcessStartInfo("bash", """" & Path.Combine(repo, "stubs", "krb5-realm.sh") & """ " & Port.ToString())
+        Dim psi As New Diagnostics.ProcessStartInfo("bash", """" & Path.Combine(repo, "stubs", "krb5-realm.sh") & """ " & INSTANCE)
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
         Using p As Diagnostics.Process = Diagnostics.Process.Start(psi)
@@ -65,11 +65,12 @@ Public Class LogInMenuTests
         Ui.Run(Sub()
                    Dim f As New F000_LogIn
                    f.Show()
-                   f.txtComputer.Text = "localhost," & Port.ToString()
+                   f.txtComputer.Text = "localhost"
+                   f.txtInstance.Text = INSTANCE
                    f.txtDatabase.Text = DB
                    f.btnLogIn.PerformClick()
                    Assert.Empty(Messages)
-                   Assert.Contains("Integrated Security=SSPI", Global.ValraDex.My.Settings.CnSt)
+                   Assert.Contains("localhost\" & INSTANCE & ";Persist Security Info=False;Integrated Security=SSPI", Global.ValraDex.My.Settings.CnSt)
                    Assert.True(Global.ValraDex.My.MyProject.Forms.F050_Menu.Visible)
                End Sub)
     End Sub
