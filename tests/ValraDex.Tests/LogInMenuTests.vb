@@ -136,9 +136,10 @@ Public Class LogInMenuTests
             Dim menuEnded As Boolean = False
             RunProgram(Sub()
                            Dim login As F000_LogIn = OpenForm(Of F000_LogIn)()
-                           If OpenForm(Of F050_Menu)() IsNot Nothing Then
+                           Dim menu As F050_Menu = OpenForm(Of F050_Menu)()
+                           If menu IsNot Nothing Then
                                menuEnded = True
-                               OpenForm(Of F050_Menu)().btnEnd.PerformClick()
+                               menu.btnEnd.PerformClick()
                            ElseIf login IsNot Nothing AndAlso login.Visible Then
                                If viaMenu Then login.btnLogIn.PerformClick() Else login.btnEnd.PerformClick()
                            End If
