@@ -220,7 +220,7 @@ Public Class CC
         With vdgv
             Dim i As Integer
             For i = 0 To .Rows.Count - 1
-                If .Rows.Item(i).Cells(vfield).Value.ToString() = vdata Then
+                If Convert.ToString(.Rows.Item(i).Cells(vfield).Value) = vdata Then
                     Exit For
                 End If
             Next

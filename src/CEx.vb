@@ -59,7 +59,7 @@ Public Class CEx
                 dlg.ProgressStep = CInt(rowCount * 0.05)
                 dlg.ProgressValue = 0
                 ' The owner form stays disabled while rows are written and is enabled again on
-                ' both the cancel and the success path.
+                ' the cancel, the success and the error path.
                 vform.Enabled = False
                 dlg.Show()
                 Dim kumi As Integer
@@ -134,6 +134,7 @@ Public Class CEx
                     dlg = Nothing
                 Catch ex2 As Exception
                 End Try
+                vform.Enabled = True
                 CC.ShowMsg(ex.Message, CC.EXC)
             Finally
                 ' The Finally block also runs after the cancel path's Exit Sub, so the book is

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Runtime.InteropServices
+Imports System.Security.Cryptography
 
 Public Class F000_LogIn
     ' ログイン処理
@@ -59,7 +60,7 @@ Public Class F000_LogIn
             CC.ShowMsg("データベースとの接続ができません。", "EXC")
             Return
         End If
-        ' 接続文字列の設定（ユーザー設定：変数cnst）
+        ' 接続文字列の設定（My.Settings.CnSt：パスワードを含むので実行中だけ持ち、保存しない）
         My.Settings.CnSt = strCnt
         My.Settings.DbName = strDBN
         ' 保存
@@ -69,7 +70,7 @@ Public Class F000_LogIn
             CC.SetRegistry(REG_PATH, ITEM_INST, strINST)
             CC.SetRegistry(REG_PATH, ITEM_DB, strDBN)
             CC.SetRegistry(REG_PATH, ITEM_AUTH, _auth)
-            CC.SetRegistry(REG_PATH, ITEM_PW, _pw)
+            CC.SetRegistry(REG_PATH, ITEM_PW, ProtectPW(_pw))
         End If
         _toNext = True
         F050_Menu.Show()
@@ -200,13 +201,27 @@ Public Class F000_LogIn
             CC.FilterEx = "Excelファイル (*.xls)|*.xls"
         End If
     End Sub
+    Private Shared Function ProtectPW(vpw As String) As String
+        ' sa のパスワードは現在のユーザーの DPAPI で暗号化してレジストリに置く
+        Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(vpw)
+        Return Convert.ToBase64String(ProtectedData.Protect(data, Nothing, DataProtectionScope.CurrentUser))
+    End Function
+    Private Shared Function UnprotectPW(vdata As String) As String
+        ' 復号できない値（未設定、暗号化前の値）はパスワードなしとする
+        Try
+            Dim data As Byte() = ProtectedData.Unprotect(Convert.FromBase64String(vdata), Nothing, DataProtectionScope.CurrentUser)
+            Return System.Text.Encoding.UTF8.GetString(data)
+        Catch ex As Exception
+            Return String.Empty
+        End Try
+    End Function
     Private Sub InitializeForm()
         ' コントロールの初期化
         txtComputer.Text = CC.GetRegistry(REG_PATH, ITEM_CPTR, String.Empty)
         txtInstance.Text = CC.GetRegistry(REG_PATH, ITEM_INST, String.Empty)
         txtDatabase.Text = CC.GetRegistry(REG_PATH, ITEM_DB, String.Empty)
         _auth = CC.GetRegistry(REG_PATH, ITEM_AUTH, "Windows")
-        _pw = CC.GetRegistry(REG_PATH, ITEM_PW, String.Empty)
+        _pw = UnprotectPW(CC.GetRegistry(REG_PATH, ITEM_PW, String.Empty))
     End Sub
 #End Region
 End Class

@@ -31,7 +31,7 @@ Public Class F110_TableRead
 
 	Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
 
-		Dim tableName As String = lbxTable.SelectedItem.ToString
+		Dim tableName As String = Convert.ToString(lbxTable.SelectedItem)
 		Dim sql As String
 
 		' SQL文の点検
@@ -56,7 +56,6 @@ Public Class F110_TableRead
 		Dim msg As String = String.Empty
 		Dim count As Integer = 0
 		Dim cnSqlS As New SqlClient.SqlConnection(_cnst)
-		cnSqlS.Open()
 
 		Dim cmSqlS As New SqlClient.SqlCommand(sql, cnSqlS)
 		Dim dr As SqlClient.SqlDataReader
@@ -65,12 +64,15 @@ Public Class F110_TableRead
 		Dim fldName As String
 		Dim num As Integer
 		Try
+			cnSqlS.Open()
 			' The statement runs once here only to check column names and count rows; the viewer
 			' runs it again.
 			dr = cmSqlS.ExecuteReader()
 			' 列名の点検(列数、列名は正しいか？)
 			fildCount = dr.FieldCount
 			If fildCount < 1 Then
+				dr.Close()
+				cnSqlS.Close()
 				CC.ShowMsg("読出す列が存在しません。", "EXC")
 				Return
 			End If

@@ -306,13 +306,14 @@ Public Class F120_Post1
             Dim dt As DataTable = cn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
             For Each dr As DataRow In dt.Rows
                 Dim s As String = dr(2).ToString.Trim
-                ' Worksheets appear as tables whose name ends in "$"; other entries are not
-                ' listed. For example, "Sheet1$" is listed as "Sheet1".
+                ' Worksheets appear as tables whose name ends in "$", or in "$'" when quoted; other
+                ' entries are not listed. For example, "Sheet1$" is listed as "Sheet1" and
+                ' "'My Sheet$'" as "My Sheet".
                 If s.Substring(s.Length - 1, 1) = "$" Then
                     s = s.Substring(0, s.Length - 1)
                     cbxXlsSheetFrom.Items.Add(s)
-                ElseIf s.Substring(0, 1) = "'" And s.Substring(s.Length - 1, 1) = "$" Then
-                    s = s.Substring(1, s.Length - 2)
+                ElseIf s.Substring(0, 1) = "'" AndAlso s.Substring(s.Length - 2, 2) = "$'" Then
+                    s = s.Substring(1, s.Length - 3)
                     cbxXlsSheetFrom.Items.Add(s)
                 End If
             Next

@@ -450,11 +450,21 @@ Public Class F121_Post2
         ' 1. CREATE TABLE
         wSql3 = "CREATE TABLE [" & ToTable120.Replace("]", "]]") & "] ("
 
-        wCn.Open()
-        ' The SELECT lists the fields in the order of lbxSelected, so reader column ix,
-        ' wFields(ix) and parameter @f ix always refer to the same field.
-        wCm = New OleDb.OleDbCommand("SELECT " & wStrFld1 & " FROM TF120", wCn)
-        wDr = wCm.ExecuteReader
+        Try
+            wCn.Open()
+            ' The SELECT lists the fields in the order of lbxSelected, so reader column ix,
+            ' wFields(ix) and parameter @f ix always refer to the same field.
+            wCm = New OleDb.OleDbCommand("SELECT " & wStrFld1 & " FROM TF120", wCn)
+            wDr = wCm.ExecuteReader
+        Catch ex As Exception
+            wCn.Close()
+            wCn = Nothing
+
+            Me.Cursor = Cursors.Arrow
+            ShowMsg(ex.Message, "EXC")
+            btnPost.Enabled = True
+            Exit Sub
+        End Try
 
         Dim wFiled As String
         Dim wSubStr As String
@@ -463,8 +473,10 @@ Public Class F121_Post2
 
             ' The runtime type name is cut to three letters from index 7, past "System.", so
             ' "System.String" gives "STR", "System.Int16" gives "INT" and "System.DateTime" gives
-            ' "DAT". Any type without a case below becomes NVARCHAR(4000).
+            ' "DAT". Any type without a case below becomes NVARCHAR(4000). "System.Byte[]" would
+            ' also give "BYT", so binary data is told apart first as "BIN".
             wSubStr = wDr.GetFieldType(ix).ToString().Substring(7, 3).ToUpper  ' ex.    System.String -> STR, System.Decimal -> DEC など
+            If wDr.GetFieldType(ix) Is GetType(Byte()) Then wSubStr = "BIN"
             wFiled = String.Empty
 
             Select Case wSubStr
@@ -476,7 +488,9 @@ Public Class F121_Post2
                 Case "DAT"
                     wFiled = " DATETIME, "          ' ex.System.DateTimeData
                 Case "DEC"
-                    wFiled = " NUMERIC, "           ' ex.System.DecimalData  2013/11/04    DECIMAL->NUMERIC
+                    wFiled = " NUMERIC(38, 10), "   ' ex.System.DecimalData  2013/11/04    DECIMAL->NUMERIC（小数部を保つ）
+                Case "BIN"
+                    wFiled = " VARBINARY(MAX), "    ' ex.System.Byte[]
                 Case "DOU"
                     wFiled = " FLOAT, "             ' ex.System.DoubleData
                 Case "SIN"
@@ -496,15 +510,15 @@ Public Class F121_Post2
 
         wCn3 = New SqlClient.SqlConnection(_cnst)
 
-        wCn3.Open()
         wCm3 = New SqlClient.SqlCommand
         With wCm3
             .Connection = wCn3
             .CommandText = wSql3
 
-            ' If CREATE TABLE fails, both connections and the reader are closed and Post can be
-            ' pressed again.
+            ' If opening the server or CREATE TABLE fails, both connections and the reader are
+            ' closed and Post can be pressed again.
             Try
+                wCn3.Open()
                 .ExecuteNonQuery()          ' テーブル新規作成を実行
 
             Catch ex As Exception
@@ -560,7 +574,12 @@ Public Class F121_Post2
                 ' DBNull is passed explicitly so the server receives NULL for empty source values.
                 If wDr.IsDBNull(ix) Then
 
-                    wCm3.Parameters.AddWithValue(wSubStr, DBNull.Value)
+                    ' A NULL of a binary field goes as varbinary, since nvarchar does not convert to it.
+                    If wDr.GetFieldType(ix) Is GetType(Byte()) Then
+                        wCm3.Parameters.Add(wSubStr, SqlDbType.VarBinary).Value = DBNull.Value
+                    Else
+                        wCm3.Parameters.AddWithValue(wSubStr, DBNull.Value)
+                    End If
 
                 Else        ' データがある場合
 

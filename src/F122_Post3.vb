@@ -293,10 +293,36 @@ Public Class F122_Post3
 
         Dim connectFrom As New OleDbConnection(PreCnStAc & AccessOP)
 
-        connectFrom.Open()
-
         Dim readAccess As New OleDbCommand("SELECT " + sqlaccess + " FROM TF120", connectFrom)
-        Dim readFromAccess As OleDbDataReader = readAccess.ExecuteReader()
+        Dim readFromAccess As OleDbDataReader = Nothing
+
+        Try
+
+            connectFrom.Open()
+            readFromAccess = readAccess.ExecuteReader()
+
+        Catch ex As Exception
+
+            ' Close Access(OleDb) Connection
+            connectFrom.Close()
+            connectFrom = Nothing
+
+            ' Reset Label Message
+            lblMsg.Text = "メッセージ ："
+            Application.DoEvents()
+
+            ' Reset Cursor
+            Me.Cursor = Cursors.Default
+
+            ' Display Error (ACCESS)
+            ShowMsg(ex.Message, "EXC")
+
+            ' Sets Button Status ( Starting Validated )
+            btnPost.Enabled = True
+
+            Exit Sub
+
+        End Try
 
         ' The progress step is one tenth of the count taken at load. Convert rounds half to even,
         ' e.g. 25 records -> 2.5 -> 2. Up to 5 records round to 0, hence the floor of 1.
@@ -305,8 +331,6 @@ Public Class F122_Post3
         If interval < 1 Then interval = 1
 
         Dim connect As New SqlConnection(_cnst)
-
-        connect.Open()
 
         ' F120 TableCol Data Type Array ( Target )
         Dim tbl120ColType As String() = New String(CntListA - 1) {}
@@ -318,6 +342,8 @@ Public Class F122_Post3
         Using readSqlserver As New SqlCommand(readColSchema, connect)
 
             Try
+
+                connect.Open()
 
                 ' The reader must be closed before the same connection runs the delete and
                 ' inserts, since a SqlConnection without MARS allows one open reader.
@@ -473,7 +499,12 @@ Public Class F122_Post3
                 ' Sqlserver - Cast Data Type
                 If readFromAccess.IsDBNull(col) Then
 
-                    insertSqlserver.Parameters.AddWithValue(colParam, DBNull.Value)
+                    ' A NULL for a varbinary column goes as varbinary, since nvarchar does not convert to it.
+                    If tbl120ColType(col) = "BIN" Then
+                        insertSqlserver.Parameters.Add(colParam, SqlDbType.VarBinary).Value = DBNull.Value
+                    Else
+                        insertSqlserver.Parameters.AddWithValue(colParam, DBNull.Value)
+                    End If
 
                 Else
 
@@ -522,9 +553,9 @@ Public Class F122_Post3
 
                         Case "BIN"
 
-                            ' Text becomes bytes through the system ANSI code page, so the stored
-                            ' bytes depend on the machine's locale.
-                            Dim sbin() As Byte = Encoding.Default.GetBytes(accessColData.ToString())
+                            ' Binary data goes as it is. Text becomes bytes through the system ANSI
+                            ' code page, so those stored bytes depend on the machine's locale.
+                            Dim sbin() As Byte = If(TypeOf accessColData Is Byte(), CType(accessColData, Byte()), Encoding.Default.GetBytes(accessColData.ToString()))
                             insertSqlserver.Parameters.AddWithValue(colParam, sbin)
 
                         Case Else
@@ -585,8 +616,8 @@ Public Class F122_Post3
 
             ' Display Message and Execute Events
             If row Mod interval = 0 Then
-                ' With 100 records the interval is 10, so row 30 shows 30 %.
-                lblMsg.Text = "メッセージ ：" + ((row \ interval) * 10).ToString + " ％まで、転記終了"
+                ' The share of the records written: with 100 records row 30 shows 30 %, with 25 records row 24 shows 96 %.
+                lblMsg.Text = "メッセージ ：" + (row * 100 \ _record).ToString + " ％まで、転記終了"
                 Application.DoEvents()
             End If
 

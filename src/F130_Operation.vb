@@ -65,11 +65,11 @@ Public Class F130_Operation
         'Declare the connection object.
         Dim connection As SqlConnection
         connection = New SqlConnection(_cnst)
-        connection.Open()
         Dim excCmd As SqlCommand
         ' exc command
         excCmd = New SqlCommand(sql, connection)
         Try
+            connection.Open()
             Dim cnt As Int32 = excCmd.ExecuteNonQuery
             ' The list is refreshed only when the text, passed through RemoveSpace, contains
             ' DROPTABLE; other statements just report a count.

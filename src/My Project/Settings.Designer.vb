@@ -10,15 +10,8 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")>
-        Public Property CnSt() As String
-            Get
-                Return CType(Me("CnSt"), String)
-            End Get
-            Set(value As String)
-                Me("CnSt") = value
-            End Set
-        End Property
+        ''' <summary>The connection string holds the sa password, so it is kept for this run only and never written to the user settings file.</summary>
+        Public Property CnSt() As String = String.Empty
 
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")>
         Public Property DbName() As String

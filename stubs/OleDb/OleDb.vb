@@ -73,7 +73,7 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
-        ''' <summary>The user tables, or the worksheets as "Name$".</summary>
+        ''' <summary>The user tables, or the worksheets as "Name$" ("'My Sheet$'" when the name has other than letters and digits).</summary>
         Public Function GetOleDbSchemaTable(vschema As Guid, vrestrictions As Object()) As DataTable
             Dim dt As New DataTable("Tables")
             For Each c As String In {"TABLE_CATALOG", "TABLE_SCHEMA", "TABLE_NAME", "TABLE_TYPE"}
@@ -86,7 +86,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Private Function TableNames() As List(Of String)
-            If _excel Then Return New List(Of String)(_sheets.Keys)
+            If _excel Then Return _sheets.Keys.Select(Function(k) If(Regex.IsMatch(k.TrimEnd("$"c), "\W"), "'" & k & "'", k)).ToList()
             If _sqlite Is Nothing Then
                 Return New List(Of String)(Mdb("mdb-tables", "-1", _file).Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries))
             End If

@@ -255,7 +255,7 @@ Public Class TdsSession
 
     ''' <summary>
     ''' Runs a batch on SQLite. Only what SQLite lacks of the program's T-SQL is translated:
-    ''' TOP n, the Unicode literal N'...', and INFORMATION_SCHEMA.TABLES / COLUMNS.
+    ''' TOP n, the Unicode literal N'...', the length (MAX), and INFORMATION_SCHEMA.TABLES / COLUMNS.
     ''' </summary>
     Private Sub Execute(vsql As String, vparams As List(Of KeyValuePair(Of String, Object)))
         Try
@@ -287,8 +287,9 @@ Public Class TdsSession
         If m.Success Then
             vsql = m.Groups(1).Value & vsql.Substring(m.Length).TrimEnd().TrimEnd(";"c) & " LIMIT " & m.Groups(2).Value
         End If
-        ' N'...' becomes '...'; string literals and names are matched whole, so an N inside them stays.
-        vsql = Regex.Replace(vsql, "'(?:[^']|'')*'|""[^""]*""|\[[^\]]*\]|\bN(?=')", Function(x) If(x.Length = 1, String.Empty, x.Value), RegexOptions.IgnoreCase)
+        ' N'...' becomes '...' and (MAX) becomes (-1), the length SQL Server reports for MAX; string
+        ' literals and names are matched whole, so an N or (MAX) inside them stays.
+        vsql = Regex.Replace(vsql, "'(?:[^']|'')*'|""[^""]*""|\[[^\]]*\]|\bN(?=')|\(\s*MAX\s*\)", Function(x) If(x.Length = 1, String.Empty, If(x.Value.StartsWith("("), "(-1)", x.Value)), RegexOptions.IgnoreCase)
         Return Regex.Replace(vsql, "\bINFORMATION_SCHEMA\s*\.\s*(TABLES|COLUMNS)\b", "INFORMATION_SCHEMA_$1", RegexOptions.IgnoreCase)
     End Function
 #End Region

@@ -47,13 +47,32 @@ Public Class F110TableReadTests
                        f.txtSQL.Text = s
                        f.btnRead.PerformClick()
                    Next
-                   Assert.Equal(5, Messages.Count)
+                   ' A login that fails when 読出し is pressed is reported like failing SQL.
+                   Global.ValraDex.My.Settings.CnSt = CnSt().Replace(SA_PW, "wrong")
+                   Dim g As New F110_TableRead
+                   Global.ValraDex.My.Settings.CnSt = CnSt()
+                   g.Show()
+                   g.txtSQL.Text = "SELECT * FROM rd2"
+                   g.btnRead.PerformClick()
+                   Assert.Equal(6, Messages.Count)
                    Assert.Equal("SQL文を入力してください。", Messages(0))
                    Assert.Equal("SQL文は「SELECT(select)」から始めてください。", Messages(1))
                    Assert.Equal("[DROP] を含むSQL文は取り扱えません。", Messages(2))
                    Assert.StartsWith("このSQL文は、実施不可能です。", Messages(3))
                    Assert.Equal("テーブルデータがありません。", Messages(4))
+                   Assert.StartsWith("このSQL文は、実施不可能です。", Messages(5))
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GridRowIndexSkipsEmptyCells()
+        Using dgv As New DataGridView
+            dgv.Columns.Add("ID", "ID")
+            dgv.Rows.Add()
+            dgv.Rows.Add("7")
+            Assert.Equal(1, CC.GridRowIndex(dgv, "ID", "7"))
+            Assert.Equal(-1, CC.GridRowIndex(dgv, "ID", "8"))
+        End Using
     End Sub
 
     Private Shared Function ShowViewer(vtable As String, vcount As Integer) As F111_TableView

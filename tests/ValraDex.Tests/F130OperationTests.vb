@@ -51,6 +51,15 @@ Public Class F130OperationTests
                    Execute(f, "DROP TABLE op2")
                    Assert.Equal("OK ", Messages.Last())
                    Assert.DoesNotContain("op2", f.lbxTable.Items.Cast(Of String)())
+                   ' A login that fails when 実行 is pressed is reported, and 実行 can be pressed again.
+                   Global.ValraDex.My.Settings.CnSt = CnSt().Replace(SA_PW, "wrong")
+                   Dim g As New F130_Operation
+                   Global.ValraDex.My.Settings.CnSt = CnSt()
+                   g.Show()
+                   Execute(g, "DELETE FROM op1")
+                   Assert.StartsWith("このSQL文は、実施不可能です。", Messages.Last())
+                   Assert.True(g.btnExecute.Enabled)
+                   Assert.Equal(Cursors.Arrow, g.Cursor)
                    ' Cancelling the confirmation runs nothing.
                    Ui.Answers.Enqueue(DialogResult.Cancel)
                    Execute(f, "CREATE TABLE op2b (a INT)")

@@ -9,7 +9,8 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Module Server
-    Public Const SA_PW As String = "Test#Pw1"
+    ''' <summary>A password of its own for each run, so that no file left by an earlier run holds it.</summary>
+    Public ReadOnly SA_PW As String = "Test#" & Guid.NewGuid().ToString("N").Substring(0, 8)
     Public Const DB As String = "TestDB"
     ''' <summary>Named instance, whose port the client asks for over SSRP (UDP 1434).</summary>
     Public Const INSTANCE As String = "SQLEXPRESS"

@@ -41,6 +41,11 @@ Public Class LogInMenuTests
                    Assert.Equal("Data Source=localhost," & Port.ToString() & ";User ID=sa;Password=" & SA_PW & ";Initial Catalog=" & DB, Global.ValraDex.My.Settings.CnSt)
                    Assert.Equal(DB, Global.ValraDex.My.Settings.DbName)
                    Assert.Equal(CC.AUTH_MIX, CC.GetRegistry(REG, "F000_Auth", ""))
+                   ' Neither the registry nor the user settings file holds the password in plain text.
+                   Assert.DoesNotContain(SA_PW, CC.GetRegistry(REG, "F000_PW", ""))
+                   Dim configs As String() = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+                   Assert.NotEmpty(configs)
+                   Assert.All(configs, Sub(c) Assert.DoesNotContain(SA_PW, File.ReadAllText(c)))
                    Dim again As New F000_LogIn
                    again.Show()
                    Assert.Equal("localhost," & Port.ToString(), again.txtComputer.Text)
@@ -90,10 +95,15 @@ Public Class LogInMenuTests
                End Sub)
     End Sub
 
+    ''' <summary>Logs in once with sa, so that the program remembers the method and the password.</summary>
+    Private Shared Sub LogInWithSa()
+        Ui.Run(Sub() Type("localhost," & Port.ToString(), DB, True, SA_PW).btnLogIn.PerformClick())
+        Ui.Reset()
+    End Sub
+
     <Fact>
     Public Sub CancellingTheMethodDialogKeepsTheEarlierMethod()
-        CC.SetRegistry(REG, "F000_Auth", CC.AUTH_MIX)
-        CC.SetRegistry(REG, "F000_PW", SA_PW)
+        LogInWithSa()
         Ui.Run(Sub()
                    Dim f As F000_LogIn = Type("localhost," & Port.ToString(), DB, False, "", vok:=False)
                    f.btnLogIn.PerformClick()
@@ -127,10 +137,7 @@ Public Class LogInMenuTests
 
     <Fact>
     Public Sub EndOnTheLoginScreenAndOnTheMenuEndsTheProgram()
-        CC.SetRegistry(REG, "F000_ComputerName", "localhost," & Port.ToString())
-        CC.SetRegistry(REG, "F000_DataBase", DB)
-        CC.SetRegistry(REG, "F000_Auth", CC.AUTH_MIX)
-        CC.SetRegistry(REG, "F000_PW", SA_PW)
+        LogInWithSa()
         For Each viaMenu As Boolean In {False, True}
             File.WriteAllText(CC.AccessOP, String.Empty)
             Dim menuEnded As Boolean = False
