@@ -5,7 +5,7 @@ Imports System.Security.Cryptography
 Public Class F000_LogIn
     ' ログイン処理
 #Region "Define Constants"
-    Private Const REG_PATH As String = "software\VB and VBA Program Settings\Zalvezo\SQLServer"
+    Private Const REG_PATH As String = CC.SKEY
     Private Const ITEM_AUTH As String = "F000_Auth"
     Private Const ITEM_CPTR As String = "F000_ComputerName"
     Private Const ITEM_DB As String = "F000_DataBase"
@@ -46,18 +46,18 @@ Public Class F000_LogIn
         ' 入力チェック：データベース名は空がだめ
         Dim strDBN As String = txtDatabase.Text.Trim
         If strCPN.Length = 0 Then
-            CC.ShowMsg("コンピュータ名を入力してください。", "SQL Server")
+            CC.ShowMsg("コンピュータ名を入力してください。", CC.EXC)
             txtComputer.Focus()
             Return
         End If
         If strDBN.Length = 0 Then
-            CC.ShowMsg("データベース名を入力してください。", "SQL Server")
+            CC.ShowMsg("データベース名を入力してください。", CC.EXC)
             txtDatabase.Focus()
             Return
         End If
         Dim strCnt As String = GetCnSt(strCPN, strINST, strDBN)
         If CheckConnection(strCnt) = False Then
-            CC.ShowMsg("データベースとの接続ができません。", "EXC")
+            CC.ShowMsg("データベースとの接続ができません。", CC.EXC)
             Return
         End If
         ' 接続文字列の設定（My.Settings.CnSt：パスワードを含むので実行中だけ持ち、保存しない）
@@ -127,7 +127,7 @@ Public Class F000_LogIn
     End Function
     Private Function GetCnSt(ByVal vcpt As String, ByVal vinst As String, ByVal vdb As String) As String
         GetCnSt = String.Empty
-        If _auth = "Windows" Then    ' Windows認証
+        If _auth = CC.AUTH_WIN Then    ' Windows認証
             If vinst.Length = 0 Then
                 GetCnSt = "Data Source=" & vcpt & ";" & _
                           "Persist Security Info=False;Integrated Security=SSPI;" & _
@@ -161,7 +161,7 @@ Public Class F000_LogIn
             Dim xl As Object
             xl = CreateObject("Excel.Application")
             If xl Is Nothing Then
-                CC.ShowMsg(msg, "EXC")
+                CC.ShowMsg(msg, CC.EXC)
                 Return ver
             End If
             start = True
@@ -173,9 +173,9 @@ Public Class F000_LogIn
         Catch ex1 As Exception
             ver = -1
             If start Then
-                CC.ShowMsg(ex1.Message, "EXC")
+                CC.ShowMsg(ex1.Message, CC.EXC)
             Else
-                CC.ShowMsg(msg, "EXC")
+                CC.ShowMsg(msg, CC.EXC)
             End If
         End Try
         Return ver
@@ -186,19 +186,15 @@ Public Class F000_LogIn
         If ver < 0 Then
             btnLogIn.Enabled = False
         ElseIf 12.0 <= ver Then
-            CC.PreCnStAc = "Provider=Microsoft.ACE.OLEDB.12.0;" & _
-                               "Jet OLEDB:Database Password=;Data Source="
-            CC.PreCnStEx = "Provider=Microsoft.ACE.OLEDB.12.0;" & _
-                               "Extended Properties=Excel 12.0;Data Source="
-            CC.FilterAc = "Accessファイル (*.accdb;*.mdb)|*.accdb;*.mdb"
-            CC.FilterEx = "Excelファイル (*.xls*)|*.xls*"
+            CC.PreCnStAc = CC.CNST_AC7
+            CC.PreCnStEx = CC.CNST_EX7
+            CC.FilterAc = CC.FLT_AC7
+            CC.FilterEx = CC.FLT_EX7
         Else ' ver = 8~   
-            CC.PreCnStAc = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
-                               "Password=;Data Source="
-            CC.PreCnStEx = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
-                               "Extended Properties=Excel 8.0;Data Source="
-            CC.FilterAc = "Accessファイル (*.mdb)|*.mdb"
-            CC.FilterEx = "Excelファイル (*.xls)|*.xls"
+            CC.PreCnStAc = CC.CNST_AC0
+            CC.PreCnStEx = CC.CNST_EX0
+            CC.FilterAc = CC.FLT_AC0
+            CC.FilterEx = CC.FLT_EX0
         End If
     End Sub
     Private Shared Function ProtectPW(vpw As String) As String
@@ -220,7 +216,7 @@ Public Class F000_LogIn
         txtComputer.Text = CC.GetRegistry(REG_PATH, ITEM_CPTR, String.Empty)
         txtInstance.Text = CC.GetRegistry(REG_PATH, ITEM_INST, String.Empty)
         txtDatabase.Text = CC.GetRegistry(REG_PATH, ITEM_DB, String.Empty)
-        _auth = CC.GetRegistry(REG_PATH, ITEM_AUTH, "Windows")
+        _auth = CC.GetRegistry(REG_PATH, ITEM_AUTH, CC.AUTH_WIN)
         _pw = UnprotectPW(CC.GetRegistry(REG_PATH, ITEM_PW, String.Empty))
     End Sub
 #End Region

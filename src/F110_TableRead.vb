@@ -37,17 +37,17 @@ Public Class F110_TableRead
 		' SQL文の点検
 		sql = txtSQL.Text.Trim
 		If sql.Length = 0 Then
-			CC.ShowMsg("SQL文を入力してください。", "EXC")
+			CC.ShowMsg("SQL文を入力してください。", CC.EXC)
 			Return
 		End If
 		' The length test keeps Substring from throwing on statements shorter than six characters.
 		If sql.Length < 6 OrElse sql.Substring(0, 6).ToUpper <> "SELECT" Then
-			CC.ShowMsg("SQL文は「SELECT(select)」から始めてください。", "EXC")
+			CC.ShowMsg("SQL文は「SELECT(select)」から始めてください。", CC.EXC)
 			Return
 		End If
 		' Any "DROP" substring is rejected, including inside names or literals.
 		If sql.ToUpper.Contains("DROP") Then
-			CC.ShowMsg("[DROP] を含むSQL文は取り扱えません。", "EXC")
+			CC.ShowMsg("[DROP] を含むSQL文は取り扱えません。", CC.EXC)
 			txtSQL.Focus()
 			Return
 		End If
@@ -73,7 +73,7 @@ Public Class F110_TableRead
 			If fildCount < 1 Then
 				dr.Close()
 				cnSqlS.Close()
-				CC.ShowMsg("読出す列が存在しません。", "EXC")
+				CC.ShowMsg("読出す列が存在しません。", CC.EXC)
 				Return
 			End If
 			fldName = String.Empty
@@ -87,7 +87,7 @@ Public Class F110_TableRead
 					cnSqlS = Nothing
 					num = i + 1
 					msg = num.ToString & " 番目の列名が不適切です。"
-					CC.ShowMsg(msg, "EXC")
+					CC.ShowMsg(msg, CC.EXC)
 					Return
 				End If
 			Next
@@ -101,14 +101,14 @@ Public Class F110_TableRead
 			cnSqlS = Nothing
 		Catch ex As Exception
 			msg = "このSQL文は、実施不可能です。" & vbCrLf & ex.Message
-			CC.ShowMsg(msg, "EXC")
+			CC.ShowMsg(msg, CC.EXC)
 			cnSqlS.Close()
 			cnSqlS = Nothing
 			Return
 		End Try
 
 		If count = 0 Then
-			CC.ShowMsg("テーブルデータがありません。", "EXC")
+			CC.ShowMsg("テーブルデータがありません。", CC.EXC)
 			Return
 		End If
 
@@ -122,7 +122,7 @@ Public Class F110_TableRead
 				"件に絞って読み出しますが、よろしいですか？"
 			If CC.MsgCanceled(msg) Then ' 処理を中止するならば
 				If CC.MsgCanceled("全件のデータを読み出しますか？", True) Then
-					CC.ShowMsg("データ読出しを中止します。", "INF")
+					CC.ShowMsg("データ読出しを中止します。", CC.INF)
 					Return
 				End If
 			Else
@@ -241,7 +241,7 @@ Public Class F110_TableRead
 
 	Private Sub txtSQL_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSQL.KeyPress
 		' Enter moves focus to the Read button instead of adding a line break.
-		If e.KeyChar = ChrW(13) Then
+		If e.KeyChar = ControlChars.Cr Then
 			e.Handled = True
 			btnRead.Focus()
 		End If

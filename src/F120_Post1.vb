@@ -240,7 +240,7 @@ Public Class F120_Post1
         End If
 
         If File.Exists(fp) = False Then
-            CC.ShowMsg("このファイルは存在しません。", "EXC")
+            CC.ShowMsg("このファイルは存在しません。", CC.EXC)
             btnMdbFrom.Focus()
             Exit Sub
         End If
@@ -253,7 +253,7 @@ Public Class F120_Post1
             'fromフォームのカーソルをArrowに戻す
             Cursor = Cursors.Arrow
             Dim msg As String = "Accessファイルを開くことができません。" & vbCrLf & ex.Message
-            CC.ShowMsg(msg, "EXC")
+            CC.ShowMsg(msg, CC.EXC)
             btnMdbFrom.Focus()
             Exit Sub
         End Try
@@ -265,7 +265,7 @@ Public Class F120_Post1
             Next
             dt = Nothing
         Catch ex As Exception
-            CC.ShowMsg(ex.Message, "EXC")
+            CC.ShowMsg(ex.Message, CC.EXC)
         Finally
             cn.Close()
             cn = Nothing
@@ -282,7 +282,7 @@ Public Class F120_Post1
         End If
 
         If File.Exists(fp) = False Then
-            CC.ShowMsg("このxlsファイルは存在しません。", "EXC")
+            CC.ShowMsg("このxlsファイルは存在しません。", CC.EXC)
             ' Clearing re-enters CheckXls with an empty path, which only moves focus.
             txtXlsFrom.Clear()
             btnXlsFrom.Focus()
@@ -297,7 +297,7 @@ Public Class F120_Post1
             'fromフォームのカーソルをArrowに戻す
             Cursor = Cursors.Arrow
             Dim msg As String = "xlsファイルに問題があります。" & vbCrLf & ex.Message
-            CC.ShowMsg(msg, "EXC")
+            CC.ShowMsg(msg, CC.EXC)
             btnXlsFrom.Focus()
             Exit Sub
         End Try
@@ -319,7 +319,7 @@ Public Class F120_Post1
             Next
             dt = Nothing
         Catch ex As Exception
-            CC.ShowMsg(ex.Message, "EXC")
+            CC.ShowMsg(ex.Message, CC.EXC)
         Finally
             cn.Close()
             cn = Nothing
@@ -438,7 +438,7 @@ Public Class F120_Post1
             If CC.ToTable120.Length = 0 Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記先のテーブルを選択してください。", "EXC")
+                CC.ShowMsg("転記先のテーブルを選択してください。", CC.EXC)
                 cbxToDbTable.Focus()
                 Exit Sub
             End If
@@ -455,7 +455,7 @@ Public Class F120_Post1
             If CC.ToTable120.Length = 0 Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記先のテーブル名を入力してください。", "EXC")
+                CC.ShowMsg("転記先のテーブル名を入力してください。", CC.EXC)
                 txtToDbTable.Focus()
                 Exit Sub
             End If
@@ -473,7 +473,7 @@ Public Class F120_Post1
             If isExist Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記先のテーブルは既に存在します。", "EXC")
+                CC.ShowMsg("転記先のテーブルは既に存在します。", CC.EXC)
                 txtToDbTable.Focus()
                 Exit Sub
             End If
@@ -489,7 +489,7 @@ Public Class F120_Post1
             If fp.Length = 0 Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記元のmdbファイル名を入力してください。", "EXC")
+                CC.ShowMsg("転記元のmdbファイル名を入力してください。", CC.EXC)
                 btnMdbFrom.Focus()
                 Exit Sub
             End If
@@ -497,7 +497,7 @@ Public Class F120_Post1
             If File.Exists(fp) = False Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記元のmdbファイルは存在しません。", "EXC")
+                CC.ShowMsg("転記元のmdbファイルは存在しません。", CC.EXC)
                 btnMdbFrom.Focus()
                 Exit Sub
             End If
@@ -505,7 +505,7 @@ Public Class F120_Post1
             If stb.Length = 0 Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記元のテーブルを選択してください。", "EXC")
+                CC.ShowMsg("転記元のテーブルを選択してください。", CC.EXC)
                 cbxMdbTableFrom.Focus()
                 Exit Sub
             End If
@@ -530,7 +530,7 @@ Public Class F120_Post1
                     Cursor = Cursors.Arrow
                     Dim msg As String = "転記元テーブルに以下の問題があります。" & vbCrLf & vbCrLf & _
                         "「" & ex.Message & "」"
-                    CC.ShowMsg(msg, "EXC")
+                    CC.ShowMsg(msg, CC.EXC)
                     Exit Sub
                 Finally
                     ' The connection is closed on every path, including the early Exit Sub on
@@ -551,7 +551,7 @@ Public Class F120_Post1
             If fp.Length = 0 Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記元のxlsファイル名を入力してください。", "EXC")
+                CC.ShowMsg("転記元のxlsファイル名を入力してください。", CC.EXC)
                 btnXlsFrom.Focus()
                 Exit Sub
             End If
@@ -559,7 +559,7 @@ Public Class F120_Post1
             If File.Exists(fp) = False Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記元のxlsファイルは存在しません。", "EXC")
+                CC.ShowMsg("転記元のxlsファイルは存在しません。", CC.EXC)
                 btnXlsFrom.Focus()
                 Exit Sub
             End If
@@ -567,7 +567,7 @@ Public Class F120_Post1
             If stb.Length = 0 Then
                 'このフォームのカーソルをArrowに戻す
                 Cursor = Cursors.Arrow
-                CC.ShowMsg("転記元のシート名を選択入力してください。", "EXC")
+                CC.ShowMsg("転記元のシート名を選択入力してください。", CC.EXC)
                 cbxXlsSheetFrom.Focus()
                 Exit Sub
             End If
@@ -589,7 +589,7 @@ Public Class F120_Post1
                     Catch ex As Exception
                         cn.Close()
                         Cursor = Cursors.Arrow
-                        CC.ShowMsg("転記元のExcelシートのテーブル形式は不適切です。" & vbCrLf & ex.Message, "EXC")
+                        CC.ShowMsg("転記元のExcelシートのテーブル形式は不適切です。" & vbCrLf & ex.Message, CC.EXC)
                         Exit Sub
                     End Try
                 End Using
@@ -603,7 +603,7 @@ Public Class F120_Post1
                     If sc(i).Length = 0 Then
                         'このフォームのカーソルをArrowに戻す
                         Cursor = Cursors.Arrow
-                        CC.ShowMsg("転記元のExcelシートのテーブル形式は不適切です。", "EXC")
+                        CC.ShowMsg("転記元のExcelシートのテーブル形式は不適切です。", CC.EXC)
                         cbxXlsSheetFrom.Focus()
                         Exit Sub
                     End If
@@ -627,7 +627,7 @@ Public Class F120_Post1
                     Cursor = Cursors.Arrow
                     Dim msg As String = "転記元のExcelシートに以下の問題があります。" & vbCrLf & vbCrLf & _
                         "「" & ex.Message & "」"
-                    CC.ShowMsg(msg, "EXC")
+                    CC.ShowMsg(msg, CC.EXC)
                     Exit Sub
                 Finally
                     cn.Close()
@@ -664,7 +664,7 @@ Public Class F120_Post1
             'このフォームのカーソルをArrowに戻す
             Cursor = Cursors.Arrow
             ' This is reached only when neither source radio is checked.
-            CC.ShowMsg("転記元のファイル形式を選択してください。", "EXC")
+            CC.ShowMsg("転記元のファイル形式を選択してください。", CC.EXC)
             Exit Sub
         End If
 

@@ -124,7 +124,7 @@ Public Class F121_Post2
 
         If wCountSelected < 1 Then
 
-            ShowMsg("フィールドを選択してください。", "EXC")
+            ShowMsg("フィールドを選択してください。", EXC)
             Exit Sub
 
         ElseIf wCountSelected = 1 Then
@@ -167,7 +167,7 @@ Public Class F121_Post2
         Try
             Post()
         Catch ex As Exception
-            ShowMsg(ex.Message, "EXC")
+            ShowMsg(ex.Message, EXC)
         End Try
 
     End Sub
@@ -330,7 +330,7 @@ Public Class F121_Post2
 
             Else
 
-                ShowMsg("転記元テーブルの選択が不適切です。", "EXC")
+                ShowMsg("転記元テーブルの選択が不適切です。", EXC)
                 F120_Post1.Show()
                 Me.Close()
 
@@ -389,7 +389,7 @@ Public Class F121_Post2
 
         If wCountSelected < 1 Then
 
-            ShowMsg("フィールドを選択してください。", "EXC")
+            ShowMsg("フィールドを選択してください。", EXC)
             Exit Sub
 
         ElseIf wCountSelected = 1 Then
@@ -461,7 +461,7 @@ Public Class F121_Post2
             wCn = Nothing
 
             Me.Cursor = Cursors.Arrow
-            ShowMsg(ex.Message, "EXC")
+            ShowMsg(ex.Message, EXC)
             btnPost.Enabled = True
             Exit Sub
         End Try
@@ -531,7 +531,7 @@ Public Class F121_Post2
                 wCn = Nothing
 
                 Me.Cursor = Cursors.Arrow
-                ShowMsg(ex.Message, "EXC")
+                ShowMsg(ex.Message, EXC)
                 btnPost.Enabled = True
                 Exit Sub
 
@@ -606,7 +606,7 @@ Public Class F121_Post2
 
                 Me.Cursor = Cursors.Default
                 wMsg = ij.ToString & " 番目のデータ書込みに失敗しました。" & vbCrLf & vbCrLf & ex.Message
-                ShowMsg(wMsg, "EXC")
+                ShowMsg(wMsg, EXC)
                 btnPost.Enabled = True
                 Exit Sub
             End Try
@@ -625,7 +625,7 @@ Public Class F121_Post2
 
         Me.Cursor = Cursors.Default
         wMsg = "新規テーブル [" & ToTable120 & "] へのデータ転記を終了しました。"
-        ShowMsg(wMsg, "INF")
+        ShowMsg(wMsg, INF)
 
     End Sub
 

@@ -51,7 +51,7 @@ Public Class F122_Post3
 
         ' A length above 3 means this row already holds a column name.
         If 3 < f.Length Then
-            ShowMsg("選択済みフィールドへの上書きはできません。", "EXC")
+            ShowMsg("選択済みフィールドへの上書きはできません。", EXC)
             Exit Sub
         End If
 
@@ -139,7 +139,7 @@ Public Class F122_Post3
 
         Catch ex As Exception
 
-            ShowMsg(ex.Message, "EXC")
+            ShowMsg(ex.Message, EXC)
 
         End Try
 
@@ -254,7 +254,7 @@ Public Class F122_Post3
                 msgstr = "List-Bの " + (i + 1).ToString + " 番目のフィールド名が入力されていません。" _
                      + vbCrLf + vbCrLf _
                      + "他のフィールド名の入力も確認して、再実施してください。"
-                ShowMsg(msgstr, "EXC")
+                ShowMsg(msgstr, EXC)
                 Exit Sub
             End If
 
@@ -315,7 +315,7 @@ Public Class F122_Post3
             Me.Cursor = Cursors.Default
 
             ' Display Error (ACCESS)
-            ShowMsg(ex.Message, "EXC")
+            ShowMsg(ex.Message, EXC)
 
             ' Sets Button Status ( Starting Validated )
             btnPost.Enabled = True
@@ -393,7 +393,7 @@ Public Class F122_Post3
                 Me.Cursor = Cursors.Default
 
                 ' Display Error (SQLDB)
-                ShowMsg(ex.Message, "EXC")
+                ShowMsg(ex.Message, EXC)
 
                 ' Sets Button Status ( Starting Validated )
                 btnPost.Enabled = True
@@ -450,7 +450,7 @@ Public Class F122_Post3
                         Me.Cursor = Cursors.Default
 
                         ' Display Error (SQLDB)
-                        ShowMsg(ex.Message, "EXC")
+                        ShowMsg(ex.Message, EXC)
 
                         ' Sets Button Status ( Starting Validated )
                         btnPost.Enabled = True
@@ -602,7 +602,7 @@ Public Class F122_Post3
                 ' Display Error
                 msgstr = row.ToString() + " 番目のデータ転記の操作中にエラーが発生しました。" + vbCrLf + vbCrLf + ex.Message
                 ' row starts at 1, so the message names the failing record counted from 1.
-                ShowMsg(msgstr, "EXC")
+                ShowMsg(msgstr, EXC)
 
                 ' Sets Button Status ( Starting Validated )
                 btnPost.Enabled = True
@@ -648,7 +648,7 @@ Public Class F122_Post3
         Me.Cursor = Cursors.Arrow
 
         ' Display Complete Message
-        ShowMsg("OK  ", "INF")
+        ShowMsg("OK  ", INF)
 
         ' Sets Button Status ( Starting Validated )
         btnPost.Enabled = True

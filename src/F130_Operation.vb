@@ -42,7 +42,7 @@ Public Class F130_Operation
         Dim sql As String = Me.txtSQL.Text.Trim
         Dim msg As String = String.Empty
         If sql.Length = 0 Then
-            ShowMsg("SQL文を入力してください。", "EXC")
+            ShowMsg("SQL文を入力してください。", EXC)
             Me.txtSQL.Focus()
             Exit Sub
         End If
@@ -50,7 +50,7 @@ Public Class F130_Operation
         ' literals.
         If sql.ToUpper.Contains("DROP") And sql.ToUpper.Contains("DATABASE") Then
             msg = "[DROP] と [DATABASE] を含むSQL文は取り扱えません。"
-            ShowMsg(msg, "EXC")
+            ShowMsg(msg, EXC)
             Me.txtSQL.Focus()
             Exit Sub
         End If
@@ -74,7 +74,7 @@ Public Class F130_Operation
             ' The list is refreshed only when the text, passed through RemoveSpace, contains
             ' DROPTABLE; other statements just report a count.
             If ContainDropTable(sql) Then
-                ShowMsg("OK ", "INF")
+                ShowMsg("OK ", INF)
                 If Me.chkAutoSql.Checked Then
                     Me.txtSQL.Clear()
                 End If
@@ -83,11 +83,11 @@ Public Class F130_Operation
             Else
                 ' ExecuteNonQuery returns -1 for statements other than INSERT, UPDATE and DELETE,
                 ' so -1 can appear here.
-                ShowMsg(cnt.ToString & "件の処理をしました。", "INF")
+                ShowMsg(cnt.ToString & "件の処理をしました。", INF)
             End If
         Catch ex As Exception
             msg = "このSQL文は、実施不可能です。" & vbCrLf & vbCrLf & ex.Message
-            ShowMsg(msg, "EXC")
+            ShowMsg(msg, EXC)
         Finally
             ' Runs on success or failure, so the button is always re-enabled and the cursor
             ' restored.
@@ -198,7 +198,7 @@ Public Class F130_Operation
             Handles txtSQL.KeyPress
         ' With AcceptsReturn off, Enter only moves focus to Execute and never runs the SQL on its
         ' own.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             Me.btnExecute.Focus()
         End If
