@@ -79,8 +79,7 @@ Public Class CC
     ''' <remarks>第1フィールドは１でなく０</remarks>
     Public Shared Function GetFieldList(vtable As String) As List(Of String)
         Dim ans As New List(Of String)
-        Dim cnst As String = My.Settings.CnSt
-        Using cn As New SqlConnection(cnst)
+        Using cn As New SqlConnection(My.Settings.CnSt)
             ' TABLE_NAME is matched without a schema, so tables of the same name in different
             ' schemas all add their columns.
             Dim sql As String = "SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @table"
@@ -109,8 +108,7 @@ Public Class CC
     ''' <remarks></remarks>
     Public Shared Function GetTableList() As List(Of String)
         Dim ans As New List(Of String)
-        Dim cnst As String = My.Settings.CnSt
-        Using cn As New SqlConnection(cnst)
+        Using cn As New SqlConnection(My.Settings.CnSt)
             ' Only base tables are listed, views excluded. Errors are not caught here and reach
             ' the caller.
             Dim sql As String = "SELECT * FROM INFORMATION_SCHEMA.TABLES WHERE " & _
@@ -145,8 +143,7 @@ Public Class CC
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function Apo(vitem As String) As String
-        Dim ans As String = "'" & vitem & "'"
-        Return ans
+        Return "'" & vitem & "'"
     End Function
 
     ''' <summary>
@@ -356,10 +353,8 @@ Public Class CC
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function RemoveSpace(vitem As String) As String
-        Dim ans As String
-        ans = vitem.Replace(" ", "")
         ' The second replace removes the full-width space.
-        Return ans.Replace("　", "")
+        Return vitem.Replace(" ", "").Replace("　", "")
     End Function
     ''' <summary>
     ''' スペースをつくる

@@ -52,8 +52,8 @@ Public Class CEx
             Try
                 dlg.Text = "Excelファイルに書き込み中・・・"
                 dlg.Owner = vform
-                dlg.MainMsg() = "進行状況を表示しています……"
-                dlg.SubMsg() = String.Empty
+                dlg.MainMsg = "進行状況を表示しています……"
+                dlg.SubMsg = String.Empty
                 dlg.ProgressMax = rowCount
                 dlg.ProgressMin = 0
                 dlg.ProgressStep = CInt(rowCount * 0.05)

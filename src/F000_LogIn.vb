@@ -87,8 +87,7 @@ Public Class F000_LogIn
 
     Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         CC.SetForm(Me)
-        Dim verNo As String = My.Application.Info.Version.ToString
-        Me.Text = Me.Text & " (Ver " & verNo & ")"
+        Me.Text = Me.Text & " (Ver " & My.Application.Info.Version.ToString & ")"
 
         InitializeForm()
         If CC.IsFirstTime = True Then

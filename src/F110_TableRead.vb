@@ -172,8 +172,7 @@ Public Class F110_TableRead
 		' Item 0 "*" excludes the field items: checking "*" unchecks all fields, and checking any
 		' field unchecks "*".
 		If lbxField.Items(0).ToString = "*" Then
-			Dim idx As Integer = e.Index
-			If idx = 0 Then
+			If e.Index = 0 Then
 				If e.NewValue = CheckState.Checked Then
 					Dim i As Integer
 					For i = 1 To lbxField.Items.Count - 1

@@ -261,7 +261,7 @@ Public Class F120_Post1
         Try
             Dim dt As DataTable = cn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
             For Each dr As DataRow In dt.Rows
-                cbxMdbTableFrom.Items.Add(CType(dr("TABLE_NAME"), String))
+                cbxMdbTableFrom.Items.Add(dr("TABLE_NAME"))
             Next
             dt = Nothing
         Catch ex As Exception
@@ -410,8 +410,7 @@ Public Class F120_Post1
     ''' </summary>
     Private Sub SetAccessOPFile()
         If File.Exists(CC.AccessOP) = False Then
-            Dim blob() As Byte = My.Resources.MdbOP
-            File.WriteAllBytes(CC.AccessOP, blob)
+            File.WriteAllBytes(CC.AccessOP, My.Resources.MdbOP)
         Else
             Using cn As New OleDbConnection(CC.PreCnStAc & CC.AccessOP)
                 cn.Open()

@@ -216,8 +216,7 @@ Public Class F130_Operation
 
     ' [Drop] を含むテーブルか ?
     Private Function ContainDropTable(ByVal vsql As String) As Boolean
-        Dim outstr As String = RemoveSpace(vsql)
-        If outstr.ToUpper.Contains("DROPTABLE") Then
+        If RemoveSpace(vsql).ToUpper.Contains("DROPTABLE") Then
             Return True
         End If
 
