@@ -60,7 +60,7 @@ Public Class F110_TableRead
 		Dim cmSqlS As New SqlClient.SqlCommand(sql, cnSqlS)
 		Dim dr As SqlClient.SqlDataReader
 		Dim i As Integer
-		Dim fildCount As Integer
+		Dim fieldCount As Integer
 		Dim fldName As String
 		Dim num As Integer
 		Try
@@ -69,15 +69,15 @@ Public Class F110_TableRead
 			' runs it again.
 			dr = cmSqlS.ExecuteReader()
 			' 列名の点検(列数、列名は正しいか？)
-			fildCount = dr.FieldCount
-			If fildCount < 1 Then
+			fieldCount = dr.FieldCount
+			If fieldCount < 1 Then
 				dr.Close()
 				cnSqlS.Close()
 				CC.ShowMsg("読出す列が存在しません。", CC.EXC)
 				Return
 			End If
 			fldName = String.Empty
-			For i = 0 To fildCount - 1
+			For i = 0 To fieldCount - 1
 				fldName = dr.GetName(i)
 				If fldName.Trim.Length = 0 Then
 					dr.Close()

@@ -329,10 +329,10 @@ Public Class F120_Post1
     Private Sub FillCbxToDBTable()
         cbxToDbTable.Items.Clear()
 
-        Dim sa As List(Of String) = CC.GetTableList()
-        If 0 < sa.Count Then
-            For i = 0 To sa.Count - 1
-                cbxToDbTable.Items.Add(sa(i))
+        Dim tables As List(Of String) = CC.GetTableList()
+        If 0 < tables.Count Then
+            For i = 0 To tables.Count - 1
+                cbxToDbTable.Items.Add(tables(i))
             Next
         End If
     End Sub
@@ -459,11 +459,11 @@ Public Class F120_Post1
                 Exit Sub
             End If
 
-            Dim al As List(Of String) = CC.GetTableList()
-            If 0 < al.Count Then
-                For i = 0 To al.Count - 1
+            Dim tables As List(Of String) = CC.GetTableList()
+            If 0 < tables.Count Then
+                For i = 0 To tables.Count - 1
                     ' The comparison ignores case, so "orders" is rejected when "ORDERS" exists.
-                    If al(i).ToUpper = CC.ToTable120.ToUpper Then
+                    If tables(i).ToUpper = CC.ToTable120.ToUpper Then
                         isExist = True
                         Exit For
                     End If
@@ -515,12 +515,12 @@ Public Class F120_Post1
                 cn.Open()
                 ' Copies the chosen table into the staging file as TF120. The table name is
                 ' bracketed so that names with spaces still work.
-                Dim q1 As String = "SELECT * INTO TF120 IN '" & CC.AccessOP & "' FROM [" & stb & "]"
+                Dim sql As String = "SELECT * INTO TF120 IN '" & CC.AccessOP & "' FROM [" & stb & "]"
                 Try
                     Using cmd As New OleDbCommand
                         With cmd
                             .Connection = cn
-                            .CommandText = q1
+                            .CommandText = sql
                             .ExecuteNonQuery()
                         End With
                     End Using
@@ -612,12 +612,12 @@ Public Class F120_Post1
                 SetAccessOPFile()
                 ' SELECT INTO fails if TF120 already exists, so SetAccessOPFile must run first. It
                 ' either writes a fresh staging file or drops the old TF120.
-                Dim q1 As String = "SELECT * INTO TF120 IN '" & CC.AccessOP & "' FROM [" & stb & "$]"
+                Dim sql As String = "SELECT * INTO TF120 IN '" & CC.AccessOP & "' FROM [" & stb & "$]"
                 Try
                     Using cmd As New OleDbCommand
                         With cmd
                             .Connection = cn
-                            .CommandText = q1
+                            .CommandText = sql
                             .ExecuteNonQuery()
                         End With
                     End Using

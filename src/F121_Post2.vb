@@ -381,11 +381,11 @@ Public Class F121_Post2
         Dim wMsg As String = String.Empty
         Dim wCm As OleDb.OleDbCommand                               ' For Access
         Dim wDr As OleDb.OleDbDataReader
-        Dim ix, ij As Integer
+        Dim ix, wRow As Integer
 
-        Dim wCn3 As SqlClient.SqlConnection                         ' For SQLServer
-        Dim wCm3 As SqlClient.SqlCommand                            ' For SQLServer
-        Dim wSql1 As String
+        Dim wCnSql As SqlClient.SqlConnection                       ' For SQLServer
+        Dim wCmSql As SqlClient.SqlCommand                          ' For SQLServer
+        Dim wSqlInsert As String
 
         If wCountSelected < 1 Then
 
@@ -428,33 +428,33 @@ Public Class F121_Post2
         Next
 
         ' 元テーブルから選択されたフィールド名
-        Dim wStrFld1 As String = String.Empty
+        Dim wStrFields As String = String.Empty
 
         For ix = 0 To wCountSelected - 1
 
-            wStrFld1 = wStrFld1 & "[" & wFields(ix).Trim & "], "
+            wStrFields = wStrFields & "[" & wFields(ix).Trim & "], "
 
         Next
 
-        wStrFld1 = wStrFld1.Trim
+        wStrFields = wStrFields.Trim
         ' After Trim, "[a], [b], " becomes "[a], [b],", and this drops the final comma to give
         ' "[a], [b]".
-        wStrFld1 = wStrFld1.Substring(0, wStrFld1.Length - 1)
+        wStrFields = wStrFields.Substring(0, wStrFields.Length - 1)
 
         Dim wCn As New OleDb.OleDbConnection(PreCnStAc & AccessOP)       ' For Access
 
-        Dim wSql3 As String = String.Empty
+        Dim wSqlCreate As String = String.Empty
 
         Me.Cursor = Cursors.WaitCursor
 
         ' 1. CREATE TABLE
-        wSql3 = "CREATE TABLE [" & ToTable120.Replace("]", "]]") & "] ("
+        wSqlCreate = "CREATE TABLE [" & ToTable120.Replace("]", "]]") & "] ("
 
         Try
             wCn.Open()
             ' The SELECT lists the fields in the order of lbxSelected, so reader column ix,
             ' wFields(ix) and parameter @f ix always refer to the same field.
-            wCm = New OleDb.OleDbCommand("SELECT " & wStrFld1 & " FROM TF120", wCn)
+            wCm = New OleDb.OleDbCommand("SELECT " & wStrFields & " FROM TF120", wCn)
             wDr = wCm.ExecuteReader
         Catch ex As Exception
             wCn.Close()
@@ -466,7 +466,7 @@ Public Class F121_Post2
             Exit Sub
         End Try
 
-        Dim wFiled As String
+        Dim wColType As String
         Dim wSubStr As String
 
         For ix = 0 To wCountSelected - 1    ' 各フィールドのデータ型に応じるフィールドを新規テーブルに作成する。
@@ -477,53 +477,53 @@ Public Class F121_Post2
             ' also give "BYT", so binary data is told apart first as "BIN".
             wSubStr = wDr.GetFieldType(ix).ToString().Substring(7, 3).ToUpper  ' ex.    System.String -> STR, System.Decimal -> DEC など
             If wDr.GetFieldType(ix) Is GetType(Byte()) Then wSubStr = "BIN"
-            wFiled = String.Empty
+            wColType = String.Empty
 
             Select Case wSubStr
 
                 Case "BOO"
-                    wFiled = " BIT, "               ' ex.System.BooleanData
+                    wColType = " BIT, "             ' ex.System.BooleanData
                 Case "BYT", "INT"
-                    wFiled = " INT, "               ' ex.System.ByteData, System.INT16
+                    wColType = " INT, "             ' ex.System.ByteData, System.INT16
                 Case "DAT"
-                    wFiled = " DATETIME, "          ' ex.System.DateTimeData
+                    wColType = " DATETIME, "        ' ex.System.DateTimeData
                 Case "DEC"
-                    wFiled = " NUMERIC(38, 10), "   ' ex.System.DecimalData  2013/11/04    DECIMAL->NUMERIC（小数部を保つ）
+                    wColType = " NUMERIC(38, 10), " ' ex.System.DecimalData  2013/11/04    DECIMAL->NUMERIC（小数部を保つ）
                 Case "BIN"
-                    wFiled = " VARBINARY(MAX), "    ' ex.System.Byte[]
+                    wColType = " VARBINARY(MAX), "  ' ex.System.Byte[]
                 Case "DOU"
-                    wFiled = " FLOAT, "             ' ex.System.DoubleData
+                    wColType = " FLOAT, "           ' ex.System.DoubleData
                 Case "SIN"
-                    wFiled = " REAL, "              ' ex.System.SingleData
+                    wColType = " REAL, "            ' ex.System.SingleData
                 Case Else
-                    wFiled = " NVARCHAR(4000), "    ' ex.System.String
+                    wColType = " NVARCHAR(4000), "  ' ex.System.String
             End Select
 
-            wSql3 = wSql3 & "[" & wFields(ix) & "]" & wFiled
+            wSqlCreate = wSqlCreate & "[" & wFields(ix) & "]" & wColType
 
         Next
 
-        wSql3 = wSql3.Trim
+        wSqlCreate = wSqlCreate.Trim
         ' Trim removes the trailing space of the last ", " and Substring removes the comma before
         ' the closing parenthesis is added.
-        wSql3 = wSql3.Substring(0, wSql3.Length - 1) & ")"
+        wSqlCreate = wSqlCreate.Substring(0, wSqlCreate.Length - 1) & ")"
 
-        wCn3 = New SqlClient.SqlConnection(_cnst)
+        wCnSql = New SqlClient.SqlConnection(_cnst)
 
-        wCm3 = New SqlClient.SqlCommand
-        With wCm3
-            .Connection = wCn3
-            .CommandText = wSql3
+        wCmSql = New SqlClient.SqlCommand
+        With wCmSql
+            .Connection = wCnSql
+            .CommandText = wSqlCreate
 
             ' If opening the server or CREATE TABLE fails, both connections and the reader are
             ' closed and Post can be pressed again.
             Try
-                wCn3.Open()
+                wCnSql.Open()
                 .ExecuteNonQuery()          ' テーブル新規作成を実行
 
             Catch ex As Exception
-                wCn3.Close()
-                wCn3 = Nothing
+                wCnSql.Close()
+                wCnSql = Nothing
 
                 wDr.Close()
                 wDr = Nothing
@@ -538,34 +538,34 @@ Public Class F121_Post2
             End Try
         End With
 
-        wCm3 = Nothing
+        wCmSql = Nothing
 
         ' 2. INSERT データ
-        wSql1 = "INSERT INTO [" & ToTable120.Replace("]", "]]") & "] (" & wStrFld1 & ") VALUES ("
+        wSqlInsert = "INSERT INTO [" & ToTable120.Replace("]", "]]") & "] (" & wStrFields & ") VALUES ("
 
         For ix = 0 To wCountSelected - 1    ' 新規テーブルに作成する各フィールドのパラメータ名を付ける。
 
             ' The same expression builds the names in the INSERT text and in the per-row
             ' parameters, so both must stay alike.
             wSubStr = "@f" & PadLeft0(ix.ToString, 3)
-            wSql1 = wSql1 & wSubStr & ","   ' @f000, @f001, ...
+            wSqlInsert = wSqlInsert & wSubStr & ","   ' @f000, @f001, ...
 
         Next
 
-        wSql1 = wSql1.Substring(0, wSql1.Length - 1)
-        wSql1 = wSql1 & ")"
+        wSqlInsert = wSqlInsert.Substring(0, wSqlInsert.Length - 1)
+        wSqlInsert = wSqlInsert & ")"
 
-        ' ij is the 1-based number of the row being written. It rises only after a successful
+        ' wRow is the 1-based number of the row being written. It rises only after a successful
         ' insert, so the failure message names the failing row.
-        ij = 1
+        wRow = 1
 
         Do While wDr.Read
 
             ' A new command is built for each row so that parameters from the previous row do not
             ' pile up on it.
-            wCm3 = New SqlClient.SqlCommand
-            wCm3.Connection = wCn3
-            wCm3.CommandText = wSql1
+            wCmSql = New SqlClient.SqlCommand
+            wCmSql.Connection = wCnSql
+            wCmSql.CommandText = wSqlInsert
 
             For ix = 0 To wCountSelected - 1
 
@@ -576,14 +576,14 @@ Public Class F121_Post2
 
                     ' A NULL of a binary field goes as varbinary, since nvarchar does not convert to it.
                     If wDr.GetFieldType(ix) Is GetType(Byte()) Then
-                        wCm3.Parameters.Add(wSubStr, SqlDbType.VarBinary).Value = DBNull.Value
+                        wCmSql.Parameters.Add(wSubStr, SqlDbType.VarBinary).Value = DBNull.Value
                     Else
-                        wCm3.Parameters.AddWithValue(wSubStr, DBNull.Value)
+                        wCmSql.Parameters.AddWithValue(wSubStr, DBNull.Value)
                     End If
 
                 Else        ' データがある場合
 
-                    wCm3.Parameters.AddWithValue(wSubStr, wDr.Item(ix))
+                    wCmSql.Parameters.AddWithValue(wSubStr, wDr.Item(ix))
 
                 End If
 
@@ -592,12 +592,12 @@ Public Class F121_Post2
             ' No transaction wraps the inserts. When a row fails, the new table and the rows
             ' already written stay on the server.
             Try                         ' 転記実行
-                wCm3.ExecuteNonQuery()
-                wCm3 = Nothing
+                wCmSql.ExecuteNonQuery()
+                wCmSql = Nothing
             Catch ex As Exception
-                wCm3 = Nothing
-                wCn3.Close()
-                wCn3 = Nothing
+                wCmSql = Nothing
+                wCnSql.Close()
+                wCnSql = Nothing
 
                 wDr.Close()
                 wDr = Nothing
@@ -605,18 +605,18 @@ Public Class F121_Post2
                 wCn = Nothing
 
                 Me.Cursor = Cursors.Default
-                wMsg = ij.ToString & " 番目のデータ書込みに失敗しました。" & vbCrLf & vbCrLf & ex.Message
+                wMsg = wRow.ToString & " 番目のデータ書込みに失敗しました。" & vbCrLf & vbCrLf & ex.Message
                 ShowMsg(wMsg, EXC)
                 btnPost.Enabled = True
                 Exit Sub
             End Try
 
-            ij = ij + 1
+            wRow = wRow + 1
 
         Loop
 
-        wCn3.Close()
-        wCn3 = Nothing
+        wCnSql.Close()
+        wCnSql = Nothing
 
         wDr.Close()
         wDr = Nothing

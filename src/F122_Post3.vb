@@ -207,9 +207,9 @@ Public Class F122_Post3
 
         If 0 < lbxFieldToAvailable.Items.Count Then lbxFieldToAvailable.SelectedIndex = 0
 
-        Using connectTo As New OleDbConnection(PreCnStAc + AccessOP)
+        Using connectFrom As New OleDbConnection(PreCnStAc + AccessOP)
 
-            Dim da As New OleDbDataAdapter("SELECT * FROM TF120", connectTo)
+            Dim da As New OleDbDataAdapter("SELECT * FROM TF120", connectFrom)
             Dim dt As New DataTable()
 
             da.Fill(dt)
@@ -238,7 +238,7 @@ Public Class F122_Post3
 
         Dim sqlstr As String = String.Empty         ' @f000 
         Dim sqlselect As String = String.Empty      ' [F000] 
-        Dim toIndex As String = String.Empty
+        Dim toField As String = String.Empty
 
         Dim i As Integer
         Dim msgstr As String = String.Empty
@@ -246,11 +246,11 @@ Public Class F122_Post3
 
             ' Row i of List-B is the destination for ListSelected(i). The INSERT column list and
             ' the Access SELECT both rely on this index alignment.
-            toIndex = lbxFieldTo.Items.Item(i).ToString
+            toField = lbxFieldTo.Items.Item(i).ToString
 
             ' Unmapped rows are exactly three characters long. Every List-A field must have a
             ' destination before anything is sent.
-            If toIndex.Length < 5 Then
+            If toField.Length < 5 Then
                 msgstr = "List-Bの " + (i + 1).ToString + " 番目のフィールド名が入力されていません。" _
                      + vbCrLf + vbCrLf _
                      + "他のフィールド名の入力も確認して、再実施してください。"
@@ -258,9 +258,9 @@ Public Class F122_Post3
                 Exit Sub
             End If
 
-            toIndex = toIndex.Substring(5).Trim
+            toField = toField.Substring(5).Trim
 
-            sqlselect += "[" + toIndex.Replace("]", "]]") + "], "
+            sqlselect += "[" + toField.Replace("]", "]]") + "], "
 
         Next
 
@@ -281,11 +281,11 @@ Public Class F122_Post3
         ' Create Select Sql String ( ACCESS Table )
 
         Dim sqlaccess As String = String.Empty
-        Dim accessIndex As String = String.Empty
+        Dim accessField As String = String.Empty
 
         For i = 0 To CntListA - 1
-            accessIndex = ListSelected(i).Trim
-            sqlaccess += "[" + accessIndex + "], "
+            accessField = ListSelected(i).Trim
+            sqlaccess += "[" + accessField + "], "
         Next
 
         sqlaccess = sqlaccess.Trim

@@ -251,31 +251,31 @@ Public Class F130_Operation
         If Me.txtField.Text.Length = 0 Then Exit Sub
         Dim selItem As String = Me.lbxTable.SelectedItem.ToString
 
-        Dim ist() As String = Split(Me.txtField.Text, vbCrLf)
-        For ii As Integer = 0 To ist.Length - 1
-            ist(ii) = "[" & ist(ii) & "]"
+        Dim fields() As String = Split(Me.txtField.Text, vbCrLf)
+        For ii As Integer = 0 To fields.Length - 1
+            fields(ii) = "[" & fields(ii) & "]"
         Next
         ' Templates list at most 20 columns; a 25-column table shows the first 20.
-        Dim limit As Integer = Math.Min(ist.Length, 20)
+        Dim limit As Integer = Math.Min(fields.Length, 20)
         Dim outstr As String = String.Empty
         If Me.rdoInsert.Checked Then
-            outstr = "INSERT INTO [" & selItem & "] (" & ist(0)
+            outstr = "INSERT INTO [" & selItem & "] (" & fields(0)
             ' Gets one ", " per extra column, so [a], [b], [c] gives "INSERT INTO [T] ([a], [b],
             ' [c]) VALUES ( , , )".
             Dim back As String = " "
             If 1 < limit Then
                 For ii As Integer = 1 To limit - 1
-                    outstr &= ", " & ist(ii)
+                    outstr &= ", " & fields(ii)
                     back &= ", "
                 Next
             End If
             outstr &= ") VALUES (" & back & ")"
         ElseIf Me.rdoUpdate.Checked Then
             ' Two columns give "UPDATE [T] SET [a] = , [b] =    WHERE ".
-            outstr = "UPDATE [" & selItem & "] SET " & ist(0) & " = "
+            outstr = "UPDATE [" & selItem & "] SET " & fields(0) & " = "
             If 1 < limit Then
                 For ii As Integer = 1 To limit - 1
-                    outstr &= ", " & ist(ii) & " = "
+                    outstr &= ", " & fields(ii) & " = "
                 Next
             End If
             outstr &= "   WHERE "
