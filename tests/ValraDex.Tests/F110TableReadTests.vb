@@ -1,4 +1,4 @@
-' J4: reading a table with F110_TableRead; J5: the viewer F111_TableView and its Excel save.
+' Reading a table with F110_TableRead; the viewer F111_TableView and its Excel save.
 Imports ExcelDataReader
 
 <Collection("Program")>

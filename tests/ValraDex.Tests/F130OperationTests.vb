@@ -1,4 +1,4 @@
-' J9: INSERT/UPDATE/DELETE through F130_Operation, and the SQL Server rules the jobs rest on.
+' INSERT/UPDATE/DELETE through F130_Operation, and the SQL Server rules they rest on.
 <Collection("Program")>
 Public Class F130OperationTests
     Public Sub New()

@@ -1,4 +1,4 @@
-' J1 log in, J2 the login method dialog, J3 the menu.
+' Logging in, the login method dialog, the menu.
 <Collection("Program")>
 Public Class LogInMenuTests
     Private Const REG As String = "software\VB and VBA Program Settings\Zalvezo\SQLServer"
